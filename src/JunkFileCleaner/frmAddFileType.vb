@@ -1,0 +1,72 @@
+Imports W10MPCL
+
+Namespace JunkFileCleaner
+Public Class frmAddFileType
+    ''' <summary>
+    ''' Must be set before OK or Cancel is clicked; both handlers write their result into it.
+    ''' </summary>
+    Public Shared o_frmOptions As frmOptions
+    Private str1 As String = "Please enter a file extension."
+    Private str2 As String = "The file extension is not valid."
+    Private str3 As String = "Please enter a description."
+    Private Sub frmAddFileType_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        MultiLanguage()
+        SetControlProperty()
+        AddHandler BalloonTip1.BalloonDisplaying, AddressOf W10MPCL.ShowHelpTip.BalloonTip_BalloonDisplaying
+    End Sub
+
+    Private Sub MultiLanguage()
+        ' Under the system default language the English defaults above stay in use.
+        If CurrentLanguage <> LanguageType.SystemDefault.ToString Then
+            ComponentUpdateLangText(Me, 223)
+            TextBoxXWatermarkUpdateLangText(tbxFileType, 211)
+            ComponentUpdateLangText(lblFileTypeTip, 224)
+            TextBoxXWatermarkUpdateLangText(tbxDescription, 216)
+            ComponentUpdateLangText(btnXOK, 53)
+            ComponentUpdateLangText(btnXCancel, 54)
+            StringUpdateLangText(str1, 222)
+            StringUpdateLangText(str2, 225)
+            StringUpdateLangText(str3, 254)
+        End If
+    End Sub
+
+    Private Sub SetControlProperty()
+        W10MPCL.FormSetting.SetFormAllControlsFontSize(Me)
+    End Sub
+
+    Private Sub btnXOK_Click(sender As Object, e As EventArgs) Handles btnXOK.Click
+        ' Only a truly empty box is caught here; spaces alone pass.
+        If tbxFileType.Text = "" Then
+            W10MPCL.ShowHelpTip.ToastNotification(Me, str1, 5000, DevComponents.DotNetBar.eToastPosition.MiddleCenter)
+            Return
+        End If
+
+        ' Like tests only the first character, so "txt" and "7z" pass, ".txt" fails, and the
+        ' remaining characters go unchecked.
+        If tbxFileType.Text Like "[A-Za-z0-9]*" Then
+        Else
+            W10MPCL.ShowHelpTip.ToastNotification(Me, str2, 5000, DevComponents.DotNetBar.eToastPosition.MiddleCenter)
+            Return
+        End If
+
+        If tbxDescription.Text = "" Then
+            W10MPCL.ShowHelpTip.ToastNotification(Me, str3, 5000, DevComponents.DotNetBar.eToastPosition.MiddleCenter)
+            Return
+        End If
+
+        frmAddFileType.o_frmOptions.addedFileType = tbxFileType.Text
+        frmAddFileType.o_frmOptions.addedFileTypeDescription = tbxDescription.Text
+        Me.Close()
+    End Sub
+
+    Private Sub btnXCancel_Click(sender As Object, e As EventArgs) Handles btnXCancel.Click
+        ' Clearing both tells the options form nothing was added; closing with the title-bar
+        ' button skips this.
+        frmAddFileType.o_frmOptions.addedFileType = ""
+        frmAddFileType.o_frmOptions.addedFileTypeDescription = ""
+        Me.Close()
+    End Sub
+
+
+End Class
+End Namespace
