@@ -1,6 +1,6 @@
 Namespace JunkFileCleaner
 Module SubMain
-    Public blnComArg As Boolean = False
+    Public bLoadSettings As Boolean = False
     <STAThread()> _
     Public Sub Main(ByVal comArg As String())
         System.Windows.Forms.Application.EnableVisualStyles()
@@ -10,7 +10,7 @@ Module SubMain
             If comArg(0).ToLower = "/auto" Then
                 f.Opacity = 0
                 f.ShowInTaskbar = False
-                blnComArg = True
+                bLoadSettings = True
             End If
         End If
         f.Show()

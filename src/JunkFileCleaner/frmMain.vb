@@ -114,7 +114,7 @@ Public Class frmMain
         Dim lvi As ListViewItem
         livDrive.BeginUpdate()
         ' The saved drive list is the ";"-joined string written by livDrive_ItemChecked.
-        Dim strSavedDrive As String = MyClsAccessINI.INIRead(App_Cfg_Path, "JunkSelectedDrives", "Drives")
+        Dim strSavedDrive As String = SelectedDrives
         Dim dInfo As IO.DriveInfo
         For Each dInfo In IO.DriveInfo.GetDrives
             If dInfo.IsReady Then
@@ -237,7 +237,8 @@ Public Class frmMain
             ' Remove(0, 3) strips a drive root such as "C:\", so the key works on any drive
             ' letter. "C:\Temp\a.tmp" gives "Temp". A file at the root gives an empty key.
             Dim strSkipFolder As String = System.IO.Path.GetDirectoryName(livScanFile.SelectedItems(0).Text).Remove(0, 3)
-            MyClsAccessINI.INIWrite(App_Cfg_Path, "JunkSkipFolder", strSkipFolder, "")
+            If SkipFolders Is Nothing Then SetDefaultSkipFolders()
+            SkipFolders = New List(Of String)(SkipFolders) From {strSkipFolder}
             MessageBox.Show("Выбранная папка добавлена в список пропуска и будет проигнорирована при сканировании!", My.Application.Info.Title, MessageBoxButtons.OK, MessageBoxIcon.Information)
         Catch ex As Exception
             MessageBox.Show(ex.Message)
@@ -257,10 +258,10 @@ Public Class frmMain
             If IsOSWin7() Then
                 ' Item 0 exists here because the line above ensures at least one drive is checked.
                 ' Several drives, or a first drive not starting with "c", turn the shortcut option
-                ' off in the INI file.
+                ' off in the settings.
                 If livDrive.CheckedItems.Count > 1 OrElse Not livDrive.CheckedItems(0).Text.ToLower.StartsWith("c") Then
                     MessageBox.Show("Обнаружено несколько операционных систем на Вашем компьютере, буквы дисков могут отличаться для каждого ОС. И Вы хотите отсканировать несистемные разделы, поэтому опция <Найти ярлыки, которые не указывают на допустимую цель> отключена! Восстановите это из Опций.", My.Application.Info.Title, MessageBoxButtons.OK, MessageBoxIcon.Information)
-                    MyClsAccessINI.INIWrite(App_Cfg_Path, "JunkOtherSettings", "Find shortcuts that do not point to valid target", False)
+                    FindInvalidShortcut = False
                 End If
             End If
             ' Keeping the flag False stops livScanFile_ItemChecked from updating the menu for each
@@ -284,8 +285,8 @@ Public Class frmMain
 
     'Delete or move all selected files
     Private Sub btiDelete_ClickToMoveFile()
-        struct.strDeleteType = MyClsAccessINI.INIRead(App_Cfg_Path, "JunkDeleteType", "Removal")
-        struct.strMovePath = MyClsAccessINI.INIRead(App_Cfg_Path, "JunkDeleteType", "MovePath")
+        struct.strDeleteType = RemovalType.ToString
+        struct.strMovePath = FolderMovedTo
         If struct.strDeleteType = "MoveToFolder" Then
             ' An empty move path falls back to the BKJunkCleaner folder under the program's
             ' startup folder.
@@ -346,7 +347,7 @@ Public Class frmMain
                     End If
                 Next
 
-                MyClsAccessINI.INIWrite(App_Cfg_Path, "JunkSelectedDrives", "Drives", strSelection)
+                SelectedDrives = strSelection
             Catch
             End Try
         End If
@@ -413,7 +414,7 @@ Public Class frmMain
 
         ' The type comes from btiDelete_ClickToMoveFile. A value matching none of the three
         ' branches handles no files, but the drive totals are still refreshed below.
-        If struct.strDeleteType = "Удалить" Then
+        If struct.strDeleteType = "Permanently" Then
             ' In unattended mode (bLoadSettings) every confirmation is skipped.
             If Not bLoadSettings AndAlso MessageBox.Show("Перед удалением строго рекомендуется закрыть другие приложения ! Удалить файлы?", My.Application.Info.Title, MessageBoxButtons.YesNo, MessageBoxIcon.Warning) = DialogResult.No Then
                 Exit Sub
@@ -447,7 +448,7 @@ Public Class frmMain
                 counter += 1
             Next
 
-        ElseIf struct.strDeleteType = "Recycle" Then
+        ElseIf struct.strDeleteType = "ToRecycleBin" Then
             If Not bLoadSettings Then
                 If MessageBox.Show("Вы хотите освободить сначала Корзину?", My.Application.Info.Title, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
                     EmptyRecycle.CleanRecyle()

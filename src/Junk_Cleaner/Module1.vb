@@ -22,6 +22,9 @@ Module Module1
         Public ScanNullDir As Boolean
         Public ScanInvalidStartMenu As Boolean					'Scan invalid link in start menu
         Public ScanProgramFiles As Boolean                      'Scan invalid files in programfiles folder
+        Public ScanDownloadedProgramFiles As Boolean            'Scan Windows\Downloaded Program Files
+        Public ScanTempBurnFolder As Boolean                    'Scan the CD burning staging folder
+        Public DeleteHotFixBackup As Boolean                    'Scan the update download folder
         Public SkipSysFiles As Boolean							'Skip system /readonly files
         Public SkipReadOnly As Boolean
         Public DeleteApplicationLog As Boolean
