@@ -15,6 +15,7 @@ Namespace DevComponents.DotNetBar
 
         Public Sub New()
             WrapContents = False
+            AutoSize = True
         End Sub
 
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit

@@ -63,7 +63,7 @@ Namespace W7MPCL
                 "Modified:" & vbTab & info.LastWriteTime & vbCrLf & "Accessed:" & vbTab & info.LastAccessTime & vbCrLf &
                 "Attributes:" & vbTab & info.Attributes.ToString
             Dim window As New Form With {.Text = info.Name & " Properties", .ClientSize = New Size(460, 200), .StartPosition = FormStartPosition.CenterScreen}
-            window.Controls.Add(New TextBox With {.Text = details, .Multiline = True, .ReadOnly = True, .Dock = DockStyle.Fill})
+            window.Controls.Add(New Label With {.Text = details, .Dock = DockStyle.Fill, .Padding = New Padding(8)})
             window.Show()
         End Sub
     End Class
