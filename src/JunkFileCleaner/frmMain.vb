@@ -234,8 +234,8 @@ Public Class frmMain
     'Add selected folder into SkipFolder list
     Private Sub btiToSkipFolder_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btiToSkipFolder.Click
         Try
-            ' Remove(0, 3) strips a drive root such as "C:\", so the key works on any drive
-            ' letter. "C:\Temp\a.tmp" gives "Temp". A file at the root gives an empty key.
+            ' Remove(0, 3) strips a drive root such as "C:\", so the entry works on any drive
+            ' letter. "C:\Temp\a.tmp" gives "Temp". A file at the root gives an empty entry.
             Dim strSkipFolder As String = System.IO.Path.GetDirectoryName(livScanFile.SelectedItems(0).Text).Remove(0, 3)
             If SkipFolders Is Nothing Then SetDefaultSkipFolders()
             SkipFolders = New List(Of String)(SkipFolders) From {strSkipFolder}
