@@ -53,7 +53,7 @@ Partial Class frmScanning
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(96.0!, 96.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Dpi
-        Me.ClientSize = New System.Drawing.Size(480, 92)
+        Me.ClientSize = New System.Drawing.Size(480, 110)
         Me.ControlBox = False
         Me.Controls.Add(Me.lblPath)
         Me.Controls.Add(Me.pbScan)
