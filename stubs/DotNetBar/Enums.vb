@@ -14,11 +14,9 @@ Namespace DevComponents.DotNetBar
         ImageAndText
     End Enum
     Public Enum eBarType
-        Toolbar
         StatusBar
     End Enum
     Public Enum eItemAlignment
-        Near
         Far
     End Enum
     Public Enum eMenuVisibility

@@ -29,7 +29,7 @@ Namespace W10MPCL
     Public Class ShowHelpTip
         ''' <summary>Shows the text over the form at the given position and takes it away after the given time.</summary>
         Public Shared Sub ToastNotification(form As Form, text As String, milliseconds As Integer, position As DevComponents.DotNetBar.eToastPosition)
-            Dim toast As New Label With {.Text = text, .AutoSize = True, .Padding = New Padding(8), .BackColor = Color.FromArgb(64, 64, 64), .ForeColor = Color.White, .Name = "toast"}
+            Dim toast As New Label With {.Text = text, .AutoSize = True, .Padding = New Padding(8), .BackColor = Color.FromArgb(64, 64, 64), .ForeColor = Color.White}
             form.Controls.Add(toast)
             toast.Location = New Point((form.ClientSize.Width - toast.Width) \ 2, (form.ClientSize.Height - toast.Height) \ 2)
             toast.BringToFront()
