@@ -89,4 +89,12 @@ Public Class ScanTests
         Assert.Equal({Path.Combine(folder, "inner") & "|Temp Directory", Path.Combine(folder, "top.dat") & "|Temp Directory File"}, found)
     End Sub
 
+    <Fact>
+    Public Sub BurnScanOfAMissingFolderEndsQuietly()
+        objOptionsParameter = New OptionsParameter With {.Filter = New ArrayList, .ScanTempBurnFolder = True}
+        Dim list As New ListView
+        Call New MyClsScanDirAndFile(list, New Label, New Label).StartScanOther()
+        Assert.Empty(list.Items)
+    End Sub
+
 End Class

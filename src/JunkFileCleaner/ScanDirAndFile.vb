@@ -572,22 +572,25 @@ Module ScanDirAndFile
 
         Private Sub StartScanTempBurnFolder()
             Dim strTempBurnFolder As String = KnownFolder.GetKnownFolderPath("9E52AB10-F80D-49DF-ACB8-4330F5687855")
-            For Each file As String In Directory.GetFiles(strTempBurnFolder)
-                Try
-                    If ShowDetails = True Then
-                        TipLabel.Text = file
-                    Else
-                        TipLabel.Text = WorkingText
-                    End If
-                    Application.DoEvents()
-                    ' desktop.ini is kept, and every other file directly in the burn folder is
-                    ' listed.
-                    If Path.GetFileName(file).ToLower <> "desktop.ini" Then
-                        AddListViewItem(file, "Temp Burn File")
-                    End If
-                Catch ex As Exception
-                End Try
-            Next
+            Try
+                For Each file As String In Directory.GetFiles(strTempBurnFolder)
+                    Try
+                        If ShowDetails = True Then
+                            TipLabel.Text = file
+                        Else
+                            TipLabel.Text = WorkingText
+                        End If
+                        Application.DoEvents()
+                        ' desktop.ini is kept, and every other file directly in the burn folder is
+                        ' listed.
+                        If Path.GetFileName(file).ToLower <> "desktop.ini" Then
+                            AddListViewItem(file, "Temp Burn File")
+                        End If
+                    Catch ex As Exception
+                    End Try
+                Next
+            Catch ex As Exception
+            End Try
         End Sub
 
         Private Sub StartScanHotFixBackup()
