@@ -89,6 +89,17 @@ Public Class ScanTests
         Assert.Equal({Path.Combine(folder, "inner") & "|Temp Directory", Path.Combine(folder, "top.dat") & "|Temp Directory File"}, found)
     End Sub
 
+    ''' <summary>tests/run.sh puts the temp folder in HOME, so scanning HOME walks into it.</summary>
+    <Fact>
+    Public Sub TempScanListsTheTempFolderOnceWhenTheWalkReachesIt()
+        Dim junk As String = Path.Combine(Path.GetTempPath, Guid.NewGuid.ToString("N") & ".tmp")
+        File.WriteAllText(junk, "x")
+        FindTempFolder = True
+        Using f = NewMainForm()
+            Assert.Equal("Temp Directory File", ScanFolder(f, Path.GetDirectoryName(Path.GetDirectoryName(junk)))(junk))
+        End Using
+    End Sub
+
     <Fact>
     Public Sub BurnScanOfAMissingFolderEndsQuietly()
         objOptionsParameter = New OptionsParameter With {.Filter = New ArrayList, .ScanTempBurnFolder = True}

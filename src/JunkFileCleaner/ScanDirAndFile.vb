@@ -201,7 +201,7 @@ Module ScanDirAndFile
                 ' twice.
                 If objOptionsParameter.ScanTempDir Then
                     Try
-                        If DirectoryName.ToLower.Contains(Path.GetTempPath.ToLower) OrElse DirectoryName.ToLower.Contains((Directory.GetParent(Environment.SystemDirectory).ToString & "\temp").ToLower) Then
+                        If (DirectoryName & Path.DirectorySeparatorChar).ToLower.Contains(Path.GetTempPath.ToLower) OrElse DirectoryName.ToLower.Contains((Directory.GetParent(Environment.SystemDirectory).ToString & "\temp").ToLower) Then
                             Return True
                         End If
                     Catch ex As Exception

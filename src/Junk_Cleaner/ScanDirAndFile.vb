@@ -184,7 +184,7 @@ Module ScanDirAndFile
                 Next
                 If objOptionsParameter.ScanTempDir Then '扫描临时文件要求
                     Try
-                        If DirectoryName.ToLower.Contains(Path.GetTempPath.ToLower) OrElse DirectoryName.ToLower.Contains((Directory.GetParent(Environment.SystemDirectory).ToString & "\temp").ToLower) Then
+                        If (DirectoryName & Path.DirectorySeparatorChar).ToLower.Contains(Path.GetTempPath.ToLower) OrElse DirectoryName.ToLower.Contains((Directory.GetParent(Environment.SystemDirectory).ToString & "\temp").ToLower) Then
                             Return True
                         End If
                     Catch ex As Exception
