@@ -163,7 +163,7 @@ Module ScanDirAndFile
                                 If IsJunkFileType(objFSI.FullName) Then
                                     ' The type column is the extension in upper case without its
                                     ' dot. For example, "a.tmp" gives "TMP File".
-                                    AddListViewItem(objFSI.FullName, Path.GetExtension(objFSI.FullName).ToUpper.Remove(0, 1) & " File")
+                                    AddListViewItem(objFSI.FullName, Path.GetExtension(objFSI.FullName).ToUpper.TrimStart("."c) & " File")
                                 Else
                                     If objOptionsParameter.ScanInvalidShortcut AndAlso IsInvalidShortcut(objFSI.FullName) Then
                                         AddListViewItem(objFSI.FullName, "Invalid Link file")

@@ -144,7 +144,7 @@ Module ScanDirAndFile
                                 If IsJunkFileType(infoChild.FullName) Then      '删除符合扩展名要求的文件
                                     ' The type label comes from the extension, so "a.tmp" shows as
                                     ' "TMP 文件".
-                                    AddListViewItem(True, infoChild.FullName, MyClsGetFileDirInfo.GetFileSize(infoChild.FullName), IO.Path.GetExtension(infoChild.FullName).ToUpper.Remove(0, 1) & " 文件")
+                                    AddListViewItem(True, infoChild.FullName, MyClsGetFileDirInfo.GetFileSize(infoChild.FullName), IO.Path.GetExtension(infoChild.FullName).ToUpper.TrimStart("."c) & " 文件")
                                     Continue For
                                 End If
                                 If objOptionsParameter.ScanInvalidShortcut = True AndAlso IsInvalidShortcut(infoChild.FullName) = True Then ' 无效的快捷方式
