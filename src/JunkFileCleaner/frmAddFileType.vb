@@ -41,9 +41,9 @@ Public Class frmAddFileType
             Return
         End If
 
-        ' Like tests only the first character, so "txt" and "7z" pass, ".txt" fails, and the
-        ' remaining characters go unchecked.
-        If tbxFileType.Text Like "[A-Za-z0-9]*" Then
+        ' Like tests the first character, so "txt" and "7z" pass and ".txt" fails; a space, a
+        ' wildcard or a path separator anywhere in the extension fails too.
+        If tbxFileType.Text Like "[A-Za-z0-9]*" AndAlso tbxFileType.Text.IndexOfAny(" *?#[]\/".ToCharArray) = -1 Then
         Else
             W10MPCL.ShowHelpTip.ToastNotification(Me, str2, 5000, DevComponents.DotNetBar.eToastPosition.MiddleCenter)
             Return
