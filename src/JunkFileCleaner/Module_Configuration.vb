@@ -55,21 +55,22 @@ Module Module_Configuration
 
     Public Property JunkFileExts As System.Collections.Generic.List(Of c_FileExt)  '垃圾文件类型
         Get
-            Dim regExts = Microsoft.Win32.Registry.CurrentUser.OpenSubKey(c_FileExt.subKeyFileExts)
-            ' Returns Nothing, not an empty list, when the subkey has never been written, so
-            ' callers need to check before looping.
-            If regExts Is Nothing Then Return Nothing
-            Dim ExtList = New System.Collections.Generic.List(Of c_FileExt)
-            ' Each value name is an extension and its data the on/off state. List order follows
-            ' the registry enumeration, not the default list.
-            For Each ext As String In regExts.GetValueNames
-                ' A string other than "True" or "False" (case and surrounding spaces ignored)
-                ' throws a FormatException here.
-                Dim _keyValue As Boolean = Convert.ToBoolean(regExts.GetValue(ext))
-                Dim curFileExt = New c_FileExt(ext, _keyValue)
-                ExtList.Add(curFileExt)
-            Next
-            Return ExtList
+            Using regExts = Microsoft.Win32.Registry.CurrentUser.OpenSubKey(c_FileExt.subKeyFileExts)
+                ' Returns Nothing, not an empty list, when the subkey has never been written, so
+                ' callers need to check before looping.
+                If regExts Is Nothing Then Return Nothing
+                Dim ExtList = New System.Collections.Generic.List(Of c_FileExt)
+                ' Each value name is an extension and its data the on/off state. List order follows
+                ' the registry enumeration, not the default list.
+                For Each ext As String In regExts.GetValueNames
+                    ' A string other than "True" or "False" (case and surrounding spaces ignored)
+                    ' throws a FormatException here.
+                    Dim _keyValue As Boolean = Convert.ToBoolean(regExts.GetValue(ext))
+                    Dim curFileExt = New c_FileExt(ext, _keyValue)
+                    ExtList.Add(curFileExt)
+                Next
+                Return ExtList
+            End Using
         End Get
         Set(ByVal value As System.Collections.Generic.List(Of c_FileExt))
             ' Deleting the whole subkey first means extensions left out of the new list do not
@@ -77,16 +78,17 @@ Module Module_Configuration
             ' The call still throws if the subkey has subkeys of its own.
             Microsoft.Win32.Registry.CurrentUser.DeleteSubKey(c_FileExt.subKeyFileExts, False)
             System.Windows.Forms.Application.DoEvents()
-            Dim regExts = Microsoft.Win32.Registry.CurrentUser.CreateSubKey(c_FileExt.subKeyFileExts)
-            ' The subkey is already recreated and empty here, so a Nothing list throws and leaves
-            ' no extensions stored.
-            For Each ExtValue As c_FileExt In value
-                ' A Boolean is saved as the string "True" or "False". The getter's
-                ' Convert.ToBoolean reads that back, and it also accepts a numeric value. Registry
-                ' value names ignore case, so ".TMP" and ".tmp" in one list end up as one entry
-                ' holding the later state.
-                regExts.SetValue(ExtValue.Ext, ExtValue.Checked)
-            Next
+            Using regExts = Microsoft.Win32.Registry.CurrentUser.CreateSubKey(c_FileExt.subKeyFileExts)
+                ' The subkey is already recreated and empty here, so a Nothing list throws and leaves
+                ' no extensions stored.
+                For Each ExtValue As c_FileExt In value
+                    ' A Boolean is saved as the string "True" or "False". The getter's
+                    ' Convert.ToBoolean reads that back, and it also accepts a numeric value. Registry
+                    ' value names ignore case, so ".TMP" and ".tmp" in one list end up as one entry
+                    ' holding the later state.
+                    regExts.SetValue(ExtValue.Ext, ExtValue.Checked)
+                Next
+            End Using
         End Set
     End Property
 
