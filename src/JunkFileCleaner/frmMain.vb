@@ -297,7 +297,8 @@ Public Class frmMain
                 Catch
                     '理论上此判断应该可略过
                     'This should be able to be overridden
-                    IO.Directory.CreateDirectory(System.Windows.Forms.Application.StartupPath & "\BKJunkCleaner")
+                    struct.strMovePath = System.Windows.Forms.Application.StartupPath & "\BKJunkCleaner"
+                    IO.Directory.CreateDirectory(struct.strMovePath)
                 End Try
             End If
         End If
