@@ -9,4 +9,5 @@ runner="${NUGET_PACKAGES:-$HOME/.nuget/packages}/xunit.runner.console/2.9.3/tool
 home=$(mktemp -d)
 trap 'rm -rf "$home"' EXIT
 mkdir "$home/tmp"
-HOME="$home" TMPDIR="$home/tmp" MONO_IOMAP=all xvfb-run -a mono "$runner" bin/Debug/net48/Tests.dll -parallel none
+# -noappdomain: unloading the tests' app domain under Mono now and then hangs once they have run.
+HOME="$home" TMPDIR="$home/tmp" MONO_IOMAP=all xvfb-run -a mono "$runner" bin/Debug/net48/Tests.dll -parallel none -noappdomain
