@@ -24,9 +24,9 @@ Friend Module Harness
         Run(f, "SetBar")
         Call New W7MPCL.CreateDevContextMenu(f.livScanFile, f.Bar1, Nothing, {f.btiProperties, f.btiGotoFolder, f.btiToSkipFolder}).ContextMenuForListViewItem()
         frmScanning.objFrmMain = f
-        struct.removed_file_paths = New ArrayList
-        struct.scanned_file_paths = New ArrayList
-        struct.disks = New ArrayList
+        objScanState.removed_file_paths = New ArrayList
+        objScanState.scanned_file_paths = New ArrayList
+        objScanState.disks = New ArrayList
         Run(f, "GetAllDrives", bLoadSettings)
         If Not bLoadSettings Then
             f.DrawHDPieChart(0)

@@ -12,7 +12,7 @@ Module Module_ScanState
         Public strMovePath As String
     End Structure
 
-    Public struct As ScanState
+    Public objScanState As ScanState
 
     ''' <summary>
     ''' True while the scan dialog runs a scan.

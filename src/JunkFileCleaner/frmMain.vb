@@ -40,7 +40,7 @@ Public Class frmMain
         liStatus.Text = "Приветствуем в " & My.Application.Info.Title
 
         '传ArrayList引用
-        With struct
+        With objScanState
             .removed_file_paths = New ArrayList
             .scanned_file_paths = New ArrayList
             .disks = New ArrayList
@@ -269,15 +269,15 @@ Public Class frmMain
             Me.bScanFileSelectionChanged = False
             Dim lvi As ListViewItem
             For Each lvi In livDrive.CheckedItems
-                ' The scan dialog reads the drive list from struct.disks. All three lists are
+                ' The scan dialog reads the drive list from objScanState.disks. All three lists are
                 ' cleared after it closes, so the next scan starts empty.
-                struct.disks.Add(lvi.Text)
+                objScanState.disks.Add(lvi.Text)
             Next
             Dim frmScanning As New frmScanning
             frmScanning.ShowDialog()
-            struct.scanned_file_paths.Clear()
-            struct.removed_file_paths.Clear()
-            struct.disks.Clear()
+            objScanState.scanned_file_paths.Clear()
+            objScanState.removed_file_paths.Clear()
+            objScanState.disks.Clear()
             Me.bScanFileSelectionChanged = True
             Call UpdateMenuList(Me.livScanFile)
         End If
@@ -285,20 +285,20 @@ Public Class frmMain
 
     'Delete or move all selected files
     Private Sub btiDelete_ClickToMoveFile()
-        struct.strDeleteType = RemovalType.ToString
-        struct.strMovePath = FolderMovedTo
-        If struct.strDeleteType = "MoveToFolder" Then
+        objScanState.strDeleteType = RemovalType.ToString
+        objScanState.strMovePath = FolderMovedTo
+        If objScanState.strDeleteType = "MoveToFolder" Then
             ' An empty move path falls back to the BKJunkCleaner folder under the program's
             ' startup folder.
-            If struct.strMovePath = "" Then struct.strMovePath = System.Windows.Forms.Application.StartupPath & "\BKJunkCleaner"
-            If Not IO.Directory.Exists(struct.strMovePath) Then
+            If objScanState.strMovePath = "" Then objScanState.strMovePath = System.Windows.Forms.Application.StartupPath & "\BKJunkCleaner"
+            If Not IO.Directory.Exists(objScanState.strMovePath) Then
                 Try
-                    IO.Directory.CreateDirectory(struct.strMovePath)
+                    IO.Directory.CreateDirectory(objScanState.strMovePath)
                 Catch
                     '理论上此判断应该可略过
                     'This should be able to be overridden
-                    struct.strMovePath = System.Windows.Forms.Application.StartupPath & "\BKJunkCleaner"
-                    IO.Directory.CreateDirectory(struct.strMovePath)
+                    objScanState.strMovePath = System.Windows.Forms.Application.StartupPath & "\BKJunkCleaner"
+                    IO.Directory.CreateDirectory(objScanState.strMovePath)
                 End Try
             End If
         End If
@@ -415,7 +415,7 @@ Public Class frmMain
 
         ' The type comes from btiDelete_ClickToMoveFile. A value matching none of the three
         ' branches handles no files, but the drive totals are still refreshed below.
-        If struct.strDeleteType = "Permanently" Then
+        If objScanState.strDeleteType = "Permanently" Then
             ' In unattended mode (bLoadSettings) every confirmation is skipped.
             If Not bLoadSettings AndAlso MessageBox.Show("Перед удалением строго рекомендуется закрыть другие приложения ! Удалить файлы?", My.Application.Info.Title, MessageBoxButtons.YesNo, MessageBoxIcon.Warning) = DialogResult.No Then
                 Exit Sub
@@ -449,7 +449,7 @@ Public Class frmMain
                 counter += 1
             Next
 
-        ElseIf struct.strDeleteType = "ToRecycleBin" Then
+        ElseIf objScanState.strDeleteType = "ToRecycleBin" Then
             If Not bLoadSettings Then
                 If MessageBox.Show("Вы хотите освободить сначала Корзину?", My.Application.Info.Title, MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
                     EmptyRecycle.CleanRecyle()
@@ -484,9 +484,9 @@ Public Class frmMain
                 counter += 1
             Next
 
-        ElseIf struct.strDeleteType = "MoveToFolder" Then
+        ElseIf objScanState.strDeleteType = "MoveToFolder" Then
             If Not bLoadSettings Then
-                If MessageBox.Show("Строго рекомендуется закрыть другие приложения, переместить файлы в " & struct.strMovePath & " ?", My.Application.Info.Title, MessageBoxButtons.YesNo, MessageBoxIcon.Warning) = DialogResult.No Then
+                If MessageBox.Show("Строго рекомендуется закрыть другие приложения, переместить файлы в " & objScanState.strMovePath & " ?", My.Application.Info.Title, MessageBoxButtons.YesNo, MessageBoxIcon.Warning) = DialogResult.No Then
                     Exit Sub
                 End If
             End If
@@ -506,7 +506,7 @@ Public Class frmMain
                     Exit Sub
                 End If
                 Try
-                    If FileOperate.ShellMove(lvi.Text, struct.strMovePath, False, True) = 0 Then deleteTotal += 1 ' successful move
+                    If FileOperate.ShellMove(lvi.Text, objScanState.strMovePath, False, True) = 0 Then deleteTotal += 1 ' successful move
                 Catch
                 End Try
                 lvi.Remove()

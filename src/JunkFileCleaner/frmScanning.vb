@@ -14,7 +14,7 @@ Public Class frmScanning
         objFrmMain.livScanFile.Items.Clear()
         Dim objScan As New MyClsScanDirAndFile(objFrmMain.livScanFile, lblPath, lblFound)
         ' On this machine some Windows folders don't exist; an exception ends that scan only.
-        For Each strDisk As String In struct.disks
+        For Each strDisk As String In objScanState.disks
             Try
                 objScan.StartScanFileorFolder(strDisk)
             Catch
