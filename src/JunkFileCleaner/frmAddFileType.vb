@@ -6,9 +6,9 @@ Public Class frmAddFileType
     ''' Must be set before OK or Cancel is clicked; both handlers write their result into it.
     ''' </summary>
     Public Shared o_frmOptions As frmOptions
-    Private str1 As String = "Please enter a file extension."
-    Private str2 As String = "The file extension is not valid."
-    Private str3 As String = "Please enter a description."
+    Private strNoFileType As String = "Please enter a file extension."
+    Private strInvalidFileType As String = "The file extension is not valid."
+    Private strNoDescription As String = "Please enter a description."
     Private Sub frmAddFileType_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         MultiLanguage()
         SetControlProperty()
@@ -24,9 +24,9 @@ Public Class frmAddFileType
             TextBoxXWatermarkUpdateLangText(tbxDescription, 216)
             ComponentUpdateLangText(btnXOK, 53)
             ComponentUpdateLangText(btnXCancel, 54)
-            StringUpdateLangText(str1, 222)
-            StringUpdateLangText(str2, 225)
-            StringUpdateLangText(str3, 254)
+            StringUpdateLangText(strNoFileType, 222)
+            StringUpdateLangText(strInvalidFileType, 225)
+            StringUpdateLangText(strNoDescription, 254)
         End If
     End Sub
 
@@ -37,7 +37,7 @@ Public Class frmAddFileType
     Private Sub btnXOK_Click(sender As Object, e As EventArgs) Handles btnXOK.Click
         ' Only a truly empty box is caught here; spaces alone pass.
         If tbxFileType.Text = "" Then
-            W10MPCL.ShowHelpTip.ToastNotification(Me, str1, 5000, DevComponents.DotNetBar.eToastPosition.MiddleCenter)
+            W10MPCL.ShowHelpTip.ToastNotification(Me, strNoFileType, 5000, DevComponents.DotNetBar.eToastPosition.MiddleCenter)
             Return
         End If
 
@@ -45,12 +45,12 @@ Public Class frmAddFileType
         ' wildcard or a path separator anywhere in the extension fails too.
         If tbxFileType.Text Like "[A-Za-z0-9]*" AndAlso tbxFileType.Text.IndexOfAny(" *?#[]\/".ToCharArray) = -1 Then
         Else
-            W10MPCL.ShowHelpTip.ToastNotification(Me, str2, 5000, DevComponents.DotNetBar.eToastPosition.MiddleCenter)
+            W10MPCL.ShowHelpTip.ToastNotification(Me, strInvalidFileType, 5000, DevComponents.DotNetBar.eToastPosition.MiddleCenter)
             Return
         End If
 
         If tbxDescription.Text = "" Then
-            W10MPCL.ShowHelpTip.ToastNotification(Me, str3, 5000, DevComponents.DotNetBar.eToastPosition.MiddleCenter)
+            W10MPCL.ShowHelpTip.ToastNotification(Me, strNoDescription, 5000, DevComponents.DotNetBar.eToastPosition.MiddleCenter)
             Return
         End If
 

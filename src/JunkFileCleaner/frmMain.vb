@@ -355,13 +355,13 @@ Public Class frmMain
     End Sub
 
     'Update Delete Menu AND Total FileS StatusBarPanel
-    Private Sub UpdateMenuList(ByVal listView_0 As ListView)
+    Private Sub UpdateMenuList(ByVal lv As ListView)
         ' The buttons follow the checked count: none checked enables only Select All, all checked
         ' disables Select All, and any checked item enables Delete. Properties, Go To Folder and
         ' Skip Folder need a selected item.
-        Dim intTotal As Integer = listView_0.Items.Count
-        Dim intChecked As Integer = listView_0.CheckedItems.Count
-        Dim intSelected As Integer = listView_0.SelectedItems.Count
+        Dim intTotal As Integer = lv.Items.Count
+        Dim intChecked As Integer = lv.CheckedItems.Count
+        Dim intSelected As Integer = lv.SelectedItems.Count
 
         If intTotal > 0 Then
             If intChecked = 0 Then
@@ -573,12 +573,12 @@ Public Class frmMain
         End Try
     End Sub
 
-    Private Function getSemiPieValue(ByVal double_0 As Double, ByVal double_1 As Double, ByVal double_2 As Double) As List(Of Double)
+    Private Function getSemiPieValue(ByVal dblUsed As Double, ByVal dblFree As Double, ByVal dblSaved As Double) As List(Of Double)
         Dim list As New List(Of Double)
-        list.Add(double_0)
-        list.Add(double_1)
+        list.Add(dblUsed)
+        list.Add(dblFree)
         ' A zero third value is left out, so the chart shows two slices until something is freed.
-        If double_2 <> 0 Then list.Add(double_2)
+        If dblSaved <> 0 Then list.Add(dblSaved)
         Return list
     End Function
 
