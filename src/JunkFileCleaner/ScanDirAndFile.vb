@@ -53,14 +53,14 @@ Module ScanDirAndFile
 
         Public Sub StartScanFileorFolder(ByVal ScanedDirName As String)
             ' When every option is off, the user is told and nothing is scanned.
-            If objOptionsParameter.Filter.Count = 0 AndAlso objOptionsParameter.ScanInvalidStartMenu = False AndAlso objOptionsParameter.ScanInvalidShortcut = False AndAlso objOptionsParameter.ScanNullDir = False AndAlso objOptionsParameter.ScanProgramFiles = False AndAlso objOptionsParameter.ScanTempDir = False AndAlso objOptionsParameter.ScanUnlessDir = False AndAlso objOptionsParameter.ScanZeroByte = False AndAlso objOptionsParameter.ScanMSI = False AndAlso objOptionsParameter.DeleteHotFixBackup = False AndAlso objOptionsParameter.ScanDownloadedProgramFiles = False AndAlso objOptionsParameter.ScanTempBurnFolder = False Then
+            If objOptionsParameter.Filter.Count = 0 AndAlso objOptionsParameter.ScanInvalidStartMenu = False AndAlso objOptionsParameter.ScanInvalidShortcut = False AndAlso objOptionsParameter.ScanNullDir = False AndAlso objOptionsParameter.ScanProgramFiles = False AndAlso objOptionsParameter.ScanTempDir = False AndAlso objOptionsParameter.ScanUselessDir = False AndAlso objOptionsParameter.ScanZeroByte = False AndAlso objOptionsParameter.ScanMSI = False AndAlso objOptionsParameter.DeleteHotFixBackup = False AndAlso objOptionsParameter.ScanDownloadedProgramFiles = False AndAlso objOptionsParameter.ScanTempBurnFolder = False Then
                 MessageBox.Show("Please choose a scan option at least!", My.Application.Info.Title, MessageBoxButtons.OK, MessageBoxIcon.Error)
                 Return
             Else
                 ' Only the options handled per file or per folder start the tree walk. Temp, Start
                 ' Menu, Program Files, MSI, downloaded program files, burn and update scans run
                 ' only through StartScanOther.
-                If objOptionsParameter.Filter.Count > 0 OrElse objOptionsParameter.ScanInvalidShortcut OrElse objOptionsParameter.ScanNullDir OrElse objOptionsParameter.ScanUnlessDir OrElse objOptionsParameter.ScanZeroByte Then
+                If objOptionsParameter.Filter.Count > 0 OrElse objOptionsParameter.ScanInvalidShortcut OrElse objOptionsParameter.ScanNullDir OrElse objOptionsParameter.ScanUselessDir OrElse objOptionsParameter.ScanZeroByte Then
                     ScanEachFile(ScanedDirName)
                 End If
             End If
@@ -141,7 +141,7 @@ Module ScanDirAndFile
                             ' contents never appear as separate entries. Any other folder is
                             ' walked recursively.
                             If IsSkipDirectory(objFSI.FullName) = False Then
-                                If objOptionsParameter.ScanUnlessDir AndAlso IsUnlessDirectory(objFSI.FullName) Then
+                                If objOptionsParameter.ScanUselessDir AndAlso IsUselessDirectory(objFSI.FullName) Then
                                     AddListViewItem(objFSI.FullName, "Invalid folder")
                                 Else
                                     If objOptionsParameter.ScanNullDir AndAlso AllowScanNullDir(objFSI.FullName) AndAlso Directory.GetFileSystemEntries(objFSI.FullName).Length = 0 Then
@@ -236,7 +236,7 @@ Module ScanDirAndFile
             Return False
         End Function
 
-        Private Function IsUnlessDirectory(ByVal DirectoryName As String) As Boolean
+        Private Function IsUselessDirectory(ByVal DirectoryName As String) As Boolean
             Try
                 For Each Filter As String In UselessDirTypes
                     Try

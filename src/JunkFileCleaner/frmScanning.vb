@@ -52,7 +52,7 @@ Public Class frmScanning
             .ScanProgramFiles = FindInvalidProgramFilesFolder
             .ScanTempBurnFolder = FindTempBurnFolder
             .ScanNullDir = FindEmptyFolder
-            .ScanUnlessDir = FindInvalidFolder
+            .ScanUselessDir = FindInvalidFolder
         End With
     End Sub
 

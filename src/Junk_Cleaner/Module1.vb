@@ -18,7 +18,7 @@ Module Module1
         Public ScanMSI As Boolean								'Scan Microsoft Installer Temporary Files
         Public ScanZeroByte As Boolean							'Scan zero byte files
         Public ScanTempDir As Boolean							'Scan Temp Dir forlder
-        Public ScanUnlessDir As Boolean							'Scan unnecessary folder
+        Public ScanUselessDir As Boolean							'Scan unnecessary folder
         Public ScanNullDir As Boolean
         Public ScanInvalidStartMenu As Boolean					'Scan invalid link in start menu
         Public ScanProgramFiles As Boolean                      'Scan invalid files in programfiles folder

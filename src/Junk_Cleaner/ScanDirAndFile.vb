@@ -45,7 +45,7 @@ Module ScanDirAndFile
                       objOptionsParameter.ScanNullDir = False AndAlso _
                       objOptionsParameter.ScanProgramFiles = False AndAlso _
                       objOptionsParameter.ScanTempDir = False AndAlso _
-                      objOptionsParameter.ScanUnlessDir = False AndAlso _
+                      objOptionsParameter.ScanUselessDir = False AndAlso _
                       objOptionsParameter.ScanZeroByte = False AndAlso _
                       objOptionsParameter.ScanMSI = False Then
                 MessageBox.Show("请至少选择一项要扫描的条件！", "错误", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -56,7 +56,7 @@ Module ScanDirAndFile
             If objOptionsParameter.Filter.Count <= 0 _
              AndAlso objOptionsParameter.ScanInvalidShortcut = False _
              AndAlso objOptionsParameter.ScanNullDir = False _
-             AndAlso objOptionsParameter.ScanUnlessDir = False _
+             AndAlso objOptionsParameter.ScanUselessDir = False _
              AndAlso objOptionsParameter.ScanZeroByte = False Then
                 Exit Sub '没有扫描选项
             End If
@@ -122,7 +122,7 @@ Module ScanDirAndFile
                             ' descended into.
                             If IsSkipDirectory(infoChild.FullName) = False Then
                                 '文件夹名称符合过滤条件
-                                If objOptionsParameter.ScanUnlessDir = True AndAlso IsUnlessDirectory(infoChild.FullName) = True Then '废文件夹名称符合过滤条件
+                                If objOptionsParameter.ScanUselessDir = True AndAlso IsUselessDirectory(infoChild.FullName) = True Then '废文件夹名称符合过滤条件
                                     AddListViewItem(False, infoChild.FullName, "", "废目录")
                                     Continue For
                                 End If
@@ -218,7 +218,7 @@ Module ScanDirAndFile
         ''' <summary>
         ''' Both sides are lowered, so matching ignores case. Only the last path segment is tested.
         ''' </summary>
-        Private Function IsUnlessDirectory(ByVal DirectoryName As String) As Boolean '废目录
+        Private Function IsUselessDirectory(ByVal DirectoryName As String) As Boolean '废目录
             Try
                 For Each item As String In UselessDirTypes
                     Try
