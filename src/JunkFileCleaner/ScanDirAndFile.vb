@@ -356,8 +356,8 @@ Module ScanDirAndFile
 
         Private Sub ScanStartMenu()
             Try
-                Dim strStartMenu As String = Environment.GetFolderPath(Environment.SpecialFolder.StartMenu).ToString
-                Dim strPrograms As String = Environment.GetFolderPath(Environment.SpecialFolder.Programs).ToString
+                Dim strStartMenu As String = Environment.GetFolderPath(Environment.SpecialFolder.StartMenu)
+                Dim strPrograms As String = Environment.GetFolderPath(Environment.SpecialFolder.Programs)
                 ' Only direct subfolders of each Start Menu root are checked. Because these calls
                 ' share one Try, a root that cannot be listed stops the roots after it from being
                 ' checked.
@@ -392,7 +392,7 @@ Module ScanDirAndFile
         End Sub
 
         Private Sub StartScanProgramFile()
-            Dim strProgramFiles As String = Environment.GetFolderPath(Environment.SpecialFolder.ProgramFiles).ToString
+            Dim strProgramFiles As String = Environment.GetFolderPath(Environment.SpecialFolder.ProgramFiles)
             Try
                 For Each strDir As String In Directory.GetDirectories(strProgramFiles)
                     Try
@@ -552,7 +552,7 @@ Module ScanDirAndFile
         Private Sub StartScanDownloadedProgramFiles()
             ' For example, C:\Windows\System32 gives C:\Windows\Downloaded Program Files. Only
             ' files directly in this folder are listed.
-            Dim strDownloadedProgramFiles As String = Directory.GetParent(Environment.SystemDirectory.ToString).ToString & "\Downloaded Program Files"
+            Dim strDownloadedProgramFiles As String = Directory.GetParent(Environment.SystemDirectory).ToString & "\Downloaded Program Files"
             Try
                 For Each file As String In Directory.GetFiles(strDownloadedProgramFiles)
                     Try
@@ -594,7 +594,7 @@ Module ScanDirAndFile
         End Sub
 
         Private Sub StartScanHotFixBackup()
-            Dim strHotFix As String = Path.GetPathRoot(Environment.SystemDirectory.ToString) & "\Windows\SoftwareDistribution\Download"
+            Dim strHotFix As String = Path.GetPathRoot(Environment.SystemDirectory) & "\Windows\SoftwareDistribution\Download"
             Try
                 Dim ObjDirInfo As New DirectoryInfo(strHotFix)
                 Dim objFSI As FileSystemInfo

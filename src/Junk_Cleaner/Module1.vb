@@ -37,11 +37,11 @@ Module Module1
     Public Function ByteToGB(ByVal lngByte As Long) As String
         ' One decimal, grouped thousands; 1,610,612,736 bytes gives "1.5" and values under 0.05
         ' give "0.0".
-        ByteToGB = Format(lngByte / 1024 / 1024 / 1024, "###,###,##0.0").ToString
+        ByteToGB = Format(lngByte / 1024 / 1024 / 1024, "###,###,##0.0")
     End Function
     Public Function ByteToMB(ByVal lngByte As Long) As String
         ' 1,572,864 bytes gives "1.5".
-        ByteToMB = Format(lngByte / 1024 / 1024, "###,###,##0.0").ToString
+        ByteToMB = Format(lngByte / 1024 / 1024, "###,###,##0.0")
     End Function
 
     Public Class MyClsGetFileDirInfo

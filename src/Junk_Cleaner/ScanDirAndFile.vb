@@ -338,11 +338,11 @@ Module ScanDirAndFile
             Try
                 ' The parent of Programs is the Start Menu folder. Programs itself is one of its
                 ' children, so it can be reported too.
-                Dim strpath As String = Directory.GetParent(Environment.GetFolderPath(Environment.SpecialFolder.Programs).ToString).ToString
+                Dim strpath As String = Directory.GetParent(Environment.GetFolderPath(Environment.SpecialFolder.Programs)).ToString
                 Dim arrChildDirectory1() As String
                 arrChildDirectory1 = Directory.GetDirectories(strpath)
                 GetInvalidStartMenu(arrChildDirectory1)
-                Dim strStartMenu As String = Environment.GetFolderPath(Environment.SpecialFolder.Programs).ToString
+                Dim strStartMenu As String = Environment.GetFolderPath(Environment.SpecialFolder.Programs)
                 Dim arrChildDirectory2() As String
                 arrChildDirectory2 = Directory.GetDirectories(strStartMenu)
                 GetInvalidStartMenu(arrChildDirectory2)
@@ -412,7 +412,7 @@ Module ScanDirAndFile
         ''' </summary>
         Private Sub StartScanProgramFile()
             Dim FileOrDirectoryName As String
-            Dim strpath As String = Environment.GetFolderPath(Environment.SpecialFolder.ProgramFiles).ToString
+            Dim strpath As String = Environment.GetFolderPath(Environment.SpecialFolder.ProgramFiles)
             Try
                 For Each FileOrDirectoryName In Directory.GetDirectories(strpath)
                     Try
