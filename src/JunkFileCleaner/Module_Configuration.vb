@@ -431,9 +431,9 @@ Module Module_Configuration
 
     Public Property RemovalType As enumDeleteMethod    '文件删除方式:0 直接删除,1 移动到回收站,2 移动到指定文件夹
         Get
-            ' The fallback 1 is ToRecycleBin. Converting to the enum does not check range, so a
+            ' Converting to the enum does not check range, so a
             ' stored 5 comes back as an unnamed value.
-            Return W10MPCL.OperateRegistry.REG_DWORD_GetValue(Microsoft.Win32.Registry.CurrentUser, configKeyName, "RemovalType", 1)
+            Return W10MPCL.OperateRegistry.REG_DWORD_GetValue(Microsoft.Win32.Registry.CurrentUser, configKeyName, "RemovalType", enumDeleteMethod.ToRecycleBin)
         End Get
         Set(ByVal value As enumDeleteMethod)
             W10MPCL.OperateRegistry.REG_DWORD_SetValue(Microsoft.Win32.Registry.CurrentUser, configKeyName, "RemovalType", value, -2)
