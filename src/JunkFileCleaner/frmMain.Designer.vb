@@ -408,7 +408,7 @@ Partial Class frmMain
         Me.Panel1.ResumeLayout(False)
         Me.Panel2.ResumeLayout(False)
         Me.ResumeLayout(False)
-        ldr.ResourceLoader.load_resources(Me)
+        resources.ApplyResources(Me, "$this")
     End Sub
 
     Friend WithEvents Bar1 As DevComponents.DotNetBar.Bar
