@@ -38,16 +38,16 @@ Module Module_Configuration
             End Get
         End Property
 
-        Private _Value As Boolean
+        Private _Checked As Boolean
         Public ReadOnly Property Checked() As Boolean
             Get
-                Return _Value
+                Return _Checked
             End Get
         End Property
 
         Public Sub New(Ext As String, Checked As Boolean)
             _Ext = Ext
-            _Value = Checked
+            _Checked = Checked
         End Sub
 
 
@@ -65,9 +65,7 @@ Module Module_Configuration
                 For Each ext As String In regExts.GetValueNames
                     ' A string other than "True" or "False" (case and surrounding spaces ignored)
                     ' throws a FormatException here.
-                    Dim _keyValue As Boolean = Convert.ToBoolean(regExts.GetValue(ext))
-                    Dim curFileExt = New c_FileExt(ext, _keyValue)
-                    ExtList.Add(curFileExt)
+                    ExtList.Add(New c_FileExt(ext, Convert.ToBoolean(regExts.GetValue(ext))))
                 Next
                 Return ExtList
             End Using
